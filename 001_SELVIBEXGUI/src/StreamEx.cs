@@ -9,7 +9,7 @@ namespace SELVIBEX.File
     {
         private readonly Stream baseStream;
 
-        public StreamEx(Stream stream)
+        private StreamEx(Stream stream)
         {
             baseStream = stream;
         }
