@@ -28,8 +28,9 @@ Public Class FTPClient
             FtpWq.EnableSsl = True
             FtpWq.UseBinary = True
 
-            Dim FtpWa As FtpWebResponse = FtpWq.GetResponse()
-            Return FtpWa.ContentLength
+            Using FtpWa As FtpWebResponse = FtpWq.GetResponse()
+                Return FtpWa.ContentLength
+            End Using
         Catch s As Exception
             Return -1
         End Try
