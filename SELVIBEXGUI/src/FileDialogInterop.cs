@@ -1,7 +1,5 @@
-using Microsoft.VisualBasic;
 using System;
 using System.Text;
-using System.Windows.Forms;
 using System.Runtime.InteropServices;
 using System.Collections.Generic;
 
@@ -54,10 +52,10 @@ namespace SELVIBEX.GUI
                 // Drop the two count bytes already read, so cb is the payload length; e.g. cb = 20
                 // gives an 18-byte array.
                 cb -= 2;
-                byte[] abID = new byte[cb - 1 + 1];
+                byte[] abID = new byte[cb];
                 // Copy the payload one byte at a time, advancing the pointer so it lands on the
                 // next item's count field.
-                for (int i = 0, loopTo = cb - 1; i <= loopTo; i++)
+                for (int i = 0; i < cb; i++)
                 {
                     abID[i] = Marshal.ReadByte(pNativeData);
                     pNativeData = new IntPtr(pNativeData.ToInt64() + 1L);
