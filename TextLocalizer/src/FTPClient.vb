@@ -10,7 +10,7 @@ Public Class FTPClient
         Me.FtpUrl = FtpUrl
         ' Replaces the process-wide certificate callback on ServicePointManager, so it governs
         ' every SSL request in the process. Only certificates with no policy errors are accepted.
-        ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf CheckValidationResult)
+        ServicePointManager.ServerCertificateValidationCallback = AddressOf CheckValidationResult
     End Sub
     Protected Function CheckValidationResult(ByVal sender As Object, ByVal certificate As X509Certificate, ByVal chain As X509Chain, ByVal errors As SslPolicyErrors) As Boolean
         Return errors = SslPolicyErrors.None
@@ -31,7 +31,7 @@ Public Class FTPClient
             Using FtpWa As FtpWebResponse = FtpWq.GetResponse()
                 Return FtpWa.ContentLength
             End Using
-        Catch s As Exception
+        Catch ex As Exception
             Return -1
         End Try
 
@@ -126,7 +126,7 @@ DownloadOK:
     ''' Sends from the stream's current Position, so callers must rewind first. Closing the dialog
     ''' cancels the upload and returns False.
     ''' </summary>
-    Public Function UploadFile(ByVal Path As String, ByVal ms As System.IO.MemoryStream) As Boolean
+    Public Function UploadFile(ByVal Path As String, ByVal ms As MemoryStream) As Boolean
         Dim vis As Boolean = False
         Try
             vis = ProgressDialog.Visible
@@ -165,8 +165,7 @@ DownloadOK:
             System.Threading.Thread.Sleep(500)
             ' Success requires the server's SIZE to equal the local length. A failed SIZE returns
             ' -1 and so gives False.
-            Dim L As Integer = GetFileLength(Path)
-            If L <> ms.Length Then Return False
+            If GetFileLength(Path) <> ms.Length Then Return False
             Return True
         Catch ex As Exception
             Return False
